@@ -32,6 +32,7 @@ Partial Class canvasForm
         Me.ClientSize = New System.Drawing.Size(284, 262)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "canvasForm"
+        Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.Text = "Form"
         Me.ResumeLayout(False)
