@@ -40,6 +40,13 @@ Public Class AboutForm
         Me.Close()
     End Sub
 
+    Private Sub AboutForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' Mono's NotifyIcon ignores the designer's container and Mono's Dispose leaves owned forms open,
+        ' so the tray icon is disposed and the strip closed (its FormClosing stops the event loop) here.
+        trayIcon.Dispose()
+        canvasForm.Close()
+    End Sub
+
     Private Sub tmrClose_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrClose.Tick
         ' The timer is stopped so the screen hides itself only once. Reopening it from the tray
         ' leaves it up until clicked.
