@@ -7,19 +7,19 @@ Namespace Core
     End Class
 
     Public NotInheritable Class Events
-        Private Shared WithEvents timer As New System.Windows.Forms.Timer
+        Private Shared WithEvents timer As System.Windows.Forms.Timer
 
         Public Shared Property TargetFps As Integer = 60
 
         Public Shared Event Tick As System.EventHandler(Of TickEventArgs)
 
         Public Shared Sub Run()
-            timer.Interval = System.Math.Max(1, 1000 \ TargetFps)
-            timer.Start()
+            ' Made here, the timer ticks through the calling thread's message loop.
+            timer = New System.Windows.Forms.Timer With {.Interval = System.Math.Max(1, 1000 \ TargetFps), .Enabled = True}
         End Sub
 
         Public Shared Sub QuitApplication()
-            timer.Stop()
+            timer?.Dispose()
         End Sub
 
         Private Shared Sub timer_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timer.Tick
