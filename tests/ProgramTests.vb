@@ -1,8 +1,8 @@
 Imports Glyphx
 
 ''' <summary>
-''' Each test starts the program's forms on its own thread, as My.Forms hands them out, and leaves
-''' through the tray menu's Exit.
+''' Each test starts the program's forms as My.Forms hands them out on the test's thread, and leaves
+''' through the tray menu's Exit, which disposes them so that the next test gets new ones.
 ''' </summary>
 Public Class ProgramTests
     Private Shared Function Start() As AboutForm
@@ -148,12 +148,12 @@ Public Class ProgramTests
             about.Hide()
             Pump(300)
             Assert.True(ticks > 0)
-            Dim strip As canvasForm = ProgramTests.Strip
+            Dim closedStrip As canvasForm = Strip
             about.cmiExit.PerformClick()
             ticks = 0
             Pump(300)
             Assert.True(about.IsDisposed)
-            Assert.True(strip.IsDisposed)
+            Assert.True(closedStrip.IsDisposed)
             Assert.True(trayDisposed)
             Assert.Equal(0, ticks)
         Finally
