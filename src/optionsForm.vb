@@ -39,5 +39,6 @@ Public Class optionsForm
             canvasForm.background_Color = c.Color
             Me.btnColor.BackColor = c.Color
         End If
+        c.Dispose()
     End Sub
 End Class
