@@ -133,8 +133,7 @@ Public Class canvasForm
         Return g
     End Function
     Public Sub mutate_glyph(ByVal g As glyph)
-        Dim i As Integer = 0
-        i = rng.Next(consts.RNG_MIN, consts.RNG_MAX)
+        Dim i As Integer = rng.Next(consts.RNG_MIN, consts.RNG_MAX)
         ' i is 1..99, so the chance of a morph on each tick is (Volatility-1)/99. A volatility of
         ' 4 gives 3/99, and 0 or 1 never morph.
         If (g.Volatility > i) Then g.Index = rng.Next(consts.GLYPHMAP_ITEMS)
